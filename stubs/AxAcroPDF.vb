@@ -13,8 +13,12 @@ Namespace Global.AxAcroPDFLib
         Public Property OcxState As System.Windows.Forms.AxHost.State
 
         Public Function LoadFile(ByVal fileName As String) As Boolean
-            If Not System.IO.File.Exists(fileName) Then Return False
-            Dim Conteudo As String = System.IO.File.ReadAllText(fileName, System.Text.Encoding.GetEncoding(28591))
+            Dim Conteudo As String
+            Try
+                Conteudo = System.IO.File.ReadAllText(fileName, System.Text.Encoding.GetEncoding(28591))
+            Catch ex As System.IO.IOException
+                Return False
+            End Try
             StrArquivo = fileName
             IntPaginas = System.Text.RegularExpressions.Regex.Matches(Conteudo, "/Type\s*/Page(?!s)").Count
             IntPagina = Math.Min(1, IntPaginas)
