@@ -5,7 +5,7 @@ Public Class CertificadoDigitalTestes
     Implements IDisposable
 
     Private ReadOnly Certificado As New CertificadoDigital
-    Private ReadOnly Temporaria As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+    Private ReadOnly Temporaria As String = NovaPastaTemporaria()
 
     Private Function NovoAto() As String
         Dim Caminho As String = IO.Path.Combine(Temporaria, "ato.xml")

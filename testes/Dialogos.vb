@@ -12,6 +12,11 @@ Friend Module Dialogos
     Friend ReadOnly Pasta As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dados")
     Friend ReadOnly CertificadoDeTeste As New Security.Cryptography.X509Certificates.X509Certificate2(IO.Path.Combine(Pasta, "tabeliao.pfx"), "teste")
 
+    ''' <summary>A new empty folder under the system's temporary folder.</summary>
+    Friend Function NovaPastaTemporaria() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+    End Function
+
     ''' <summary>Runs Acao; each modal window it opens goes to Resposta, or is closed. Returns the windows' texts.</summary>
     Friend Function Responder(ByVal Acao As Action, Optional ByVal Resposta As Action(Of Form) = Nothing) As String
         Dim Textos As New Text.StringBuilder

@@ -112,7 +112,7 @@ Public Class VisualizarAtoDigitalTestes
 
     <Fact>
     Public Sub ListaVaziaOuSemSelecaoAvisa()
-        Dim Vazia As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Dim Vazia As String = NovaPastaTemporaria()
         Dim Janela As VisualizarAtoDigital = Listar(Vazia)
         IO.Directory.Delete(Vazia)
         Assert.Contains("Não existe arquivo para verificação.", Responder(Sub() Disparar(Janela.cmdVisualizarArquivo, "OnClick")))
