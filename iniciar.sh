@@ -7,4 +7,4 @@ dotnet build AtosDigitais.slnx
 mono stubs/ServidorSEIAtoDigital/bin/Debug/net48/ServidorSEIAtoDigital.exe http://localhost:8732/ &
 servidor=$!
 trap 'kill $servidor' EXIT
-MONO_IOMAP=all mono 002_VisualizadorAtosDigitais/src/bin/Debug/net48/VisualizadorAtosDigitais.exe
+FONTCONFIG_FILE="$(pwd)/002_VisualizadorAtosDigitais/src/fonts.conf" MONO_IOMAP=all mono 002_VisualizadorAtosDigitais/src/bin/Debug/net48/VisualizadorAtosDigitais.exe

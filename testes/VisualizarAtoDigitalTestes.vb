@@ -58,6 +58,7 @@ Public Class VisualizarAtoDigitalTestes
         Assert.Null(Aprovado.Cells("FLAGSTATUS").Value)
         Assert.NotNull(Aprovado.Cells("STATUS").Value)
         Assert.Equal(New IO.FileInfo(IO.Path.Combine(Atos, "aprovado.ATO")).LastWriteTime, Aprovado.Cells("DATA").Value)
+        Assert.Equal("3 Kb", Aprovado.Cells("TAMANHO").Value)
     End Sub
 
     <Fact>

@@ -150,7 +150,7 @@ Public Class VisualizarAtoDigital
                     ' Index 4 is find_32x32, the pending icon.
                     dgListaArquivos.Rows(linha).Cells("STATUS").Value = imglst.Images(4)
                     dgListaArquivos.Rows(linha).Cells("NOME_ARQUIVO").Value = fi.Name
-                    dgListaArquivos.Rows(linha).Cells("TAMANHO").Value = Format(fi.Length, "###,###,##0").ToString() & " Kb"
+                    dgListaArquivos.Rows(linha).Cells("TAMANHO").Value = Format(fi.Length / 1024, "###,###,##0").ToString() & " Kb"
                     dgListaArquivos.Rows(linha).Cells("DATA").Value = fi.LastWriteTime
                     dgListaArquivos.Rows(linha).Cells("SELO").Value = ""
                     dgListaArquivos.Rows(linha).Cells("ALEATORIO").Value = ""
