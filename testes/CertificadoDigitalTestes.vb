@@ -72,6 +72,14 @@ Public Class CertificadoDigitalTestes
     End Sub
 
     <Fact>
+    Public Sub AssinaturaSemCadeiaConfiavelNaoPassa()
+        ' Signed and unchanged, but by a self-made certificate that no trusted root vouches for.
+        Dim Ato As String = IO.Path.Combine(Pasta, "desconhecido.xml")
+        Assert.False(Certificado.ValidarAssinaturaXML(Ato))
+        Assert.False(Certificado.ValidarAssinaturaXML_AtoDigital(IO.File.ReadAllText(Ato)))
+    End Sub
+
+    <Fact>
     Public Sub ExibeCertificadoDoAssinante()
         Dim Documento As New System.Xml.XmlDocument With {.PreserveWhitespace = True}
         Documento.Load(Assinar(NovoAto()))

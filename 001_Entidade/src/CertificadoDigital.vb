@@ -29,6 +29,8 @@ Public Class CertificadoDigital
                     ObjHash.TransformFinalBlock(Dados, 0, FsTamanhoBuffer)
                 End If
             Loop
+            'Arquivo vazio: o laço não roda e o hash ainda precisa ser finalizado
+            If TamBytesToLer = 0 Then ObjHash.TransformFinalBlock(Dados, 0, 0)
 
             Return ObjHash.Hash
 
@@ -173,7 +175,11 @@ Public Class CertificadoDigital
             ObjNode = ObjXmlDoc.GetElementsByTagName("Signature")
             ObjLerAssinaturaXML.LoadXml(ObjNode(0))
 
-            Return ObjLerAssinaturaXML.CheckSignature
+            'Conferindo a assinatura pelo certificado que a acompanha e a cadeia dele até uma raiz confiável
+            Dim ObjX509Dados As System.Security.Cryptography.Xml.KeyInfoX509Data = ObjLerAssinaturaXML.KeyInfo.OfType(Of System.Security.Cryptography.Xml.KeyInfoX509Data)().FirstOrDefault()
+            If ObjX509Dados Is Nothing Then Return False
+
+            Return ObjLerAssinaturaXML.CheckSignature(CType(ObjX509Dados.Certificates(0), System.Security.Cryptography.X509Certificates.X509Certificate2), False)
         Catch ex As Exception
             Throw ex
 
@@ -199,7 +205,11 @@ Public Class CertificadoDigital
             ObjNode = ObjXmlDoc.GetElementsByTagName("Signature")
             ObjLerAssinaturaXML.LoadXml(ObjNode(0))
 
-            Return ObjLerAssinaturaXML.CheckSignature
+            'Conferindo a assinatura pelo certificado que a acompanha e a cadeia dele até uma raiz confiável
+            Dim ObjX509Dados As System.Security.Cryptography.Xml.KeyInfoX509Data = ObjLerAssinaturaXML.KeyInfo.OfType(Of System.Security.Cryptography.Xml.KeyInfoX509Data)().FirstOrDefault()
+            If ObjX509Dados Is Nothing Then Return False
+
+            Return ObjLerAssinaturaXML.CheckSignature(CType(ObjX509Dados.Certificates(0), System.Security.Cryptography.X509Certificates.X509Certificate2), False)
         Catch ex As Exception
             Throw ex
 

@@ -71,7 +71,8 @@ Public Module Servidor
 
     ''' <summary>
     ''' True, with the signer's name and the act's Selo and Aleatorio, for an act whose signature holds;
-    ''' False with empty outputs for one that is missing, unreadable, unsigned or changed after signing.
+    ''' False with empty outputs for one that is missing, unreadable, unsigned, changed after signing or signed
+    ''' by a certificate that no trusted root vouches for.
     ''' </summary>
     Public Function ValidaAtoDigital(ByVal strXmlAto As String, ByRef pNomeTabeliao As String, ByRef pSelo As String, ByRef pAleatorio As String) As Boolean
         Try
