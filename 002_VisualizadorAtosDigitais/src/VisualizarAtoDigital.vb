@@ -27,12 +27,13 @@ Public Class VisualizarAtoDigital
 
     Private Sub VisualizarArquivo(ByVal StrNomeArquivo As String)
         Try
-            AxAcroPDF1.LoadFile(StrNomeArquivo.Trim)
+            If Not AxAcroPDF1.LoadFile(StrNomeArquivo.Trim) Then Throw New IOException("Não foi possível abrir o arquivo " & StrNomeArquivo.Trim)
             AxAcroPDF1.gotoNextPage()
 
 
         Catch ex As Exception
-
+            ' The callers show the error; VisualizarArquivoLote then stays off the viewer tab.
+            Throw
         End Try
     End Sub
 
@@ -185,7 +186,11 @@ Public Class VisualizarAtoDigital
     End Sub
 
     Private Sub txtNomeArquivo_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNomeArquivo.Validated
-        VisualizarArquivo(txtNomeArquivo.Text)
+        Try
+            VisualizarArquivo(txtNomeArquivo.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Function ValidarAto(ByVal pNomeArquivo As String, ByRef pNomeTabeliao As String, ByRef pSelo As String, ByRef pAleatorio As String) As Boolean
