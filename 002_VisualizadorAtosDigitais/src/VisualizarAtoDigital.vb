@@ -38,18 +38,18 @@ Public Class VisualizarAtoDigital
     End Sub
 
     Private Sub ValidarTodos()
-        Dim xy As Integer
+        Dim linha As Integer
         Dim StrArquivo As String
         Dim StrNomeAtoDigital As String
         Dim StrNomeTabeliao As String
         Dim StrSelo As String
         Dim StrAleatorio As String
         Try
-            For xy = 0 To dgListaArquivos.Rows.Count - 1
+            For linha = 0 To dgListaArquivos.Rows.Count - 1
                 ' An empty flag means not yet validated. Rows already marked "S" or "N" are
                 ' skipped until AtualizarGridLote rebuilds the grid.
-                If IsNothing(dgListaArquivos.Rows(xy).Cells("FLAGSTATUS").Value) Then
-                    StrArquivo = CType(dgListaArquivos.Rows(xy).Cells("NOME_ARQUIVO").Value, String)
+                If IsNothing(dgListaArquivos.Rows(linha).Cells("FLAGSTATUS").Value) Then
+                    StrArquivo = CType(dgListaArquivos.Rows(linha).Cells("NOME_ARQUIVO").Value, String)
                     StrNomeAtoDigital = txtDiretorio.Text.Trim() & "\" & StrArquivo
                     ' Must come before ValidarAto, which validates whatever XML this loaded.
                     AbrirArquivo(StrNomeAtoDigital)
@@ -59,15 +59,15 @@ Public Class VisualizarAtoDigital
                     If ValidarAto(StrNomeAtoDigital, StrNomeTabeliao, StrSelo, StrAleatorio) Then
                         ' Index 5 is ok_32x32 and 6 is error_32x32 in imglst, so reordering the
                         ' image list changes these icons.
-                        dgListaArquivos.Rows(xy).Cells("STATUS").Value = imglst.Images(5)
-                        dgListaArquivos.Rows(xy).Cells("FLAGSTATUS").Value = "S"
+                        dgListaArquivos.Rows(linha).Cells("STATUS").Value = imglst.Images(5)
+                        dgListaArquivos.Rows(linha).Cells("FLAGSTATUS").Value = "S"
                     Else
-                        dgListaArquivos.Rows(xy).Cells("STATUS").Value = imglst.Images(6)
-                        dgListaArquivos.Rows(xy).Cells("FLAGSTATUS").Value = "N"
+                        dgListaArquivos.Rows(linha).Cells("STATUS").Value = imglst.Images(6)
+                        dgListaArquivos.Rows(linha).Cells("FLAGSTATUS").Value = "N"
                     End If
-                    dgListaArquivos.Rows(xy).Cells("TABELIAO").Value = StrNomeTabeliao
-                    dgListaArquivos.Rows(xy).Cells("SELO").Value = StrSelo
-                    dgListaArquivos.Rows(xy).Cells("ALEATORIO").Value = StrAleatorio
+                    dgListaArquivos.Rows(linha).Cells("TABELIAO").Value = StrNomeTabeliao
+                    dgListaArquivos.Rows(linha).Cells("SELO").Value = StrSelo
+                    dgListaArquivos.Rows(linha).Cells("ALEATORIO").Value = StrAleatorio
                 End If
             Next
             MsgBox("Validação Concluída!" & vbCrLf & vbCrLf & "Verifique a legenda abaixo.", MsgBoxStyle.Information, "Validação")
