@@ -248,7 +248,7 @@ Public Class VisualizarAtoDigital
         VisualizarArquivoLote()
     End Sub
 
-    Private Sub TabVisualizar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPrincipal.Click
+    Private Sub TabPrincipal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPrincipal.Click
         If dgListaArquivos.Rows.Count > 0 Then
             If dgListaArquivos.SelectedRows.Count > 0 Then
                 ' Only an approved selection may stay on the viewer tab. Anything else sends the
