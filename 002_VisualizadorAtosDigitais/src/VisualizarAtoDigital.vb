@@ -146,12 +146,12 @@ Public Class VisualizarAtoDigital
                 fiArray = di.GetFiles("*.ATO")
                 dgListaArquivos.Rows.Clear()
                 For x = 0 To fiArray.Length - 1
-                    fi = CType(fiArray.GetValue(x), FileInfo)
+                    fi = fiArray(x)
                     linha = dgListaArquivos.Rows.Add()
                     ' Index 4 is find_32x32, the pending icon.
                     dgListaArquivos.Rows(linha).Cells("STATUS").Value = imglst.Images(4)
                     dgListaArquivos.Rows(linha).Cells("NOME_ARQUIVO").Value = fi.Name
-                    dgListaArquivos.Rows(linha).Cells("TAMANHO").Value = Format(fi.Length / 1024, "###,###,##0").ToString() & " Kb"
+                    dgListaArquivos.Rows(linha).Cells("TAMANHO").Value = Format(fi.Length / 1024, "###,###,##0") & " Kb"
                     dgListaArquivos.Rows(linha).Cells("DATA").Value = fi.LastWriteTime
                     dgListaArquivos.Rows(linha).Cells("SELO").Value = ""
                     dgListaArquivos.Rows(linha).Cells("ALEATORIO").Value = ""
